@@ -52,7 +52,7 @@ WHERE COALESCE(NULLIF(MUTGRUPGUID,''),MUTGUID)=@RefNo)SS LEFT JOIN " & Mutabakat
                 txtId.Text = read("MUTABAKATGUID").ToString.Trim
                 GuidNo = read("MUTABAKATGUID").ToString.Trim
                 CarKod = read("MUTCARKOD").ToString.Trim
-                MutId = CInt(read("MUTDURID").ToString.Trim)
+                MutId = Val(read("MUTDURID").ToString.Trim)
                 txttarih.EditValue = Now
                 read.Close()
             Else
