@@ -46,7 +46,8 @@ Public Module SqlServer
         sql = Regex.Replace(sql, "\bdbo\.", "", RegexOptions.IgnoreCase)
         sql = Regex.Replace(sql, "\bISNULL\s*\(", "IFNULL(", RegexOptions.IgnoreCase)
         sql = Regex.Replace(sql, "\bINT\s+IDENTITY\s*\(\s*\d+\s*,\s*\d+\s*\)", "INTEGER PRIMARY KEY AUTOINCREMENT", RegexOptions.IgnoreCase)
-        Dim top = Regex.Match(sql, "\bSELECT\s+TOP\s*\(?\s*(\d+)\s*\)?\s", RegexOptions.IgnoreCase)
+        Dim topPattern As New Regex("\bSELECT\s+TOP\s*\(?\s*(\d+)\s*\)?\s", RegexOptions.IgnoreCase)
+        Dim top = topPattern.Match(sql)
         Do While top.Success
             ' The LIMIT goes where this SELECT ends: at the parenthesis that closes its subquery, a ';' or the end.
             Dim depth = 0
@@ -57,7 +58,7 @@ Public Module SqlServer
                 [end] += 1
             Loop
             sql = sql.Substring(0, top.Index) & "SELECT " & sql.Substring(top.Index + top.Length, [end] - top.Index - top.Length) & " LIMIT " & top.Groups(1).Value & sql.Substring([end])
-            top = Regex.Match(sql, "\bSELECT\s+TOP\s*\(?\s*(\d+)\s*\)?\s", RegexOptions.IgnoreCase)
+            top = topPattern.Match(sql)
         Loop
         Return sql
     End Function
