@@ -36,13 +36,13 @@ Public Class frmMutabakatOnay
             Dim cm As New SqlCommand
             cm.Connection = Baglan
             ' The group GUID falls back to MUTGUID when MUTGRUPGUID is null or empty. DURUM is the
-            ' newest status by MUTDURTAR, or 0 when none exists, and the LEFT JOIN attaches that
-            ' status row.
+            ' newest status by MUTDURTAR (then MUTDURID, as the date has no time), or 0 when none
+            ' exists, and the LEFT JOIN attaches that status row, the newest first.
             cm.CommandText = "select * from (
 SELECT *, COALESCE(NULLIF(MUTGRUPGUID,''),MUTGUID) AS MUTABAKATGUID,
-ISNULL((SELECT TOP 1 MUTDURUM FROM " & MutabakatBaglanti.Tablo("TEDURUM") & " WHERE MUTDURREFNO=COALESCE(NULLIF(MUTGRUPGUID,''),MUTGUID) ORDER BY MUTDURTAR DESC),0) as DURUM FROM " & MutabakatBaglanti.Tablo("TEMUTABAKAT") & " INNER JOIN " & MutabakatBaglanti.Tablo("TEBAKIYE") & "
+ISNULL((SELECT TOP 1 MUTDURUM FROM " & MutabakatBaglanti.Tablo("TEDURUM") & " WHERE MUTDURREFNO=COALESCE(NULLIF(MUTGRUPGUID,''),MUTGUID) ORDER BY MUTDURTAR DESC, MUTDURID DESC),0) as DURUM FROM " & MutabakatBaglanti.Tablo("TEMUTABAKAT") & " INNER JOIN " & MutabakatBaglanti.Tablo("TEBAKIYE") & "
 ON MUTBAKCARKOD=MUTCARKOD AND MUTBAKFIRMAKOD=MUTFIRMAKOD
-WHERE COALESCE(NULLIF(MUTGRUPGUID,''),MUTGUID)=@RefNo)SS LEFT JOIN " & MutabakatBaglanti.Tablo("TEDURUM") & " ON TEDURUM.MUTDURREFNO=SS.MUTABAKATGUID AND TEDURUM.MUTDURUM=SS.DURUM"
+WHERE COALESCE(NULLIF(MUTGRUPGUID,''),MUTGUID)=@RefNo)SS LEFT JOIN " & MutabakatBaglanti.Tablo("TEDURUM") & " ON TEDURUM.MUTDURREFNO=SS.MUTABAKATGUID AND TEDURUM.MUTDURUM=SS.DURUM ORDER BY TEDURUM.MUTDURTAR DESC, TEDURUM.MUTDURID DESC"
             cm.Parameters.AddWithValue("@RefNo", RefNo.ToString())
             Dim da As New SqlDataAdapter(cm)
             Dim dt As New DataTable
@@ -116,13 +116,15 @@ VALUES(@RefNo,@Durum,@CarKod,@Tarih,@Ip,@KulKod,
             Bekle = False
         Catch ex As Exception
             Msg.Hata(ex)
+        Finally
+            Baglan.Close()
         End Try
     End Sub
 
 
     Private Sub BarButtonItem3_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem3.ItemClick
         Try
-            If (MutId = 0) Then
+            If (MutId <> 0) Then
             Else
                 Exit Sub
             End If
@@ -144,6 +146,8 @@ VALUES(@RefNo,@Durum,@CarKod,@Tarih,@Ip,@KulKod,
         Catch ex As Exception
             Msg.Hata(ex)
 
+        Finally
+            Baglan.Close()
         End Try
     End Sub
 

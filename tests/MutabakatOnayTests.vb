@@ -11,7 +11,7 @@ Public Class MutabakatOnayTests
             IO.File.Delete(veritabani)
             Dim port = CInt(New SqlConnectionStringBuilder(ObredexCommon.MutabakatBaglanti.BulutConnectionString).DataSource.Split(","c)(1))
             SqlServer.SqlServer.Start(port, veritabani, "Bulut.sql")
-            Calistir("INSERT INTO TEMUTABAKAT VALUES (@p0,@p1,@p2,@p3), (@p4,@p5,@p6,@p3); INSERT INTO TEBAKIYE VALUES (@p2,@p3), (@p6,@p3)", "M-1", "G-1", "C-1", "01", "M-2", "", "C-2")
+            Calistir("INSERT INTO TEMUTABAKAT VALUES (@p0,@p1,@p2,@p3), (@p4,@p5,@p6,@p3), (@p7,@p5,@p6,@p3); INSERT INTO TEBAKIYE VALUES (@p2,@p3), (@p6,@p3)", "M-1", "G-1", "C-1", "01", "M-2", "", "C-2", "M-3")
         End Sub
     End Class
 
@@ -89,12 +89,25 @@ Public Class MutabakatOnayTests
     <Fact>
     Public Sub Eski_GrupGuidYoksaMutGuid()
         Using frm As New frmMutabakatOnay
+            ' M-3 has no status row yet, so the LEFT JOIN gives no status id.
+            frm.Eski("M-3")
+            Assert.Equal("M-3", frm.txtId.Text)
+            Assert.Equal(Today, CDate(frm.txttarih.EditValue).Date)
             frm.Eski("G-1")
             Assert.Equal("G-1", frm.txtId.Text)
-            Assert.Equal(Today, CDate(frm.txttarih.EditValue).Date)
-            frm.Eski("M-2")
-            Assert.Equal("M-2", frm.txtId.Text)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub Sil_AyniGunKaydedilenEnYeniDurumuSiler()
+        Calistir("INSERT INTO TEDURUM (MUTDURREFNO,MUTDURUM,MUTDURTAR) VALUES (@p0,1,@p1), (@p0,2,@p1), (@p0,2,@p1)", "G-1", Today.ToString("yyyyMMdd"))
+        Dim kimlikler = Function() Durumlar("G-1").Rows.Cast(Of DataRow).Select(Function(r) CInt(r("MUTDURID"))).ToList()
+        Dim once = kimlikler()
+        Using frm As New frmMutabakatOnay
+            frm.Eski("G-1")
+            Assert.Equal({frm.Msg.AskDelete, frm.Msg.Deleted}, Cevapla(DialogResult.OK, Sub() frm.BarButtonItem3.PerformClick()))
+        End Using
+        Assert.Equal(once.Take(once.Count - 1), kimlikler())
     End Sub
 
     <Fact>
