@@ -14,18 +14,10 @@ Public Class frmMutabakatOnay
         InitializeComponent()
 
         ' InitializeComponent() çağrısından sonra başlatmalarınızı ekleyin.
-        Dim conv As New Obredex.Convert
-        Dim dt As New DataTable
-        dt = conv.EnumToDatatable(GetType(Obredex.Enums.MutabakatStates))
-
         ' The saved @Durum value is the ID column of the MutabakatStates enum rows.
-        txtdurum.Properties.DataSource = dt
+        txtdurum.Properties.DataSource = New Obredex.Convert().EnumToDatatable(GetType(Obredex.Enums.MutabakatStates))
         txtdurum.Properties.ValueMember = "ID"
         txtdurum.Properties.DisplayMember = "NAME"
-
-        Dim dt2 As New DataTable
-        dt2 = New Obredex.Convert().EnumToDatatable(GetType(Obredex.Enums.MutabakatStates))
-
     End Sub
     Public Sub Eski(ByVal RefNo As String)
         Try
