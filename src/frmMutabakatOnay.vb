@@ -35,10 +35,7 @@ SELECT *, COALESCE(NULLIF(MUTGRUPGUID,''),MUTGUID) AS MUTABAKATGUID,
 ISNULL((SELECT TOP 1 MUTDURUM FROM " & MutabakatBaglanti.Tablo("TEDURUM") & " WHERE MUTDURREFNO=COALESCE(NULLIF(MUTGRUPGUID,''),MUTGUID) ORDER BY MUTDURTAR DESC, MUTDURID DESC),0) as DURUM FROM " & MutabakatBaglanti.Tablo("TEMUTABAKAT") & " INNER JOIN " & MutabakatBaglanti.Tablo("TEBAKIYE") & "
 ON MUTBAKCARKOD=MUTCARKOD AND MUTBAKFIRMAKOD=MUTFIRMAKOD
 WHERE COALESCE(NULLIF(MUTGRUPGUID,''),MUTGUID)=@RefNo)SS LEFT JOIN " & MutabakatBaglanti.Tablo("TEDURUM") & " ON TEDURUM.MUTDURREFNO=SS.MUTABAKATGUID AND TEDURUM.MUTDURUM=SS.DURUM ORDER BY TEDURUM.MUTDURTAR DESC, TEDURUM.MUTDURID DESC"
-            cm.Parameters.AddWithValue("@RefNo", RefNo.ToString())
-            Dim da As New SqlDataAdapter(cm)
-            Dim dt As New DataTable
-            da.Fill(dt)
+            cm.Parameters.AddWithValue("@RefNo", RefNo)
             Dim read As SqlDataReader = cm.ExecuteReader
             If read.Read Then
                 txtId.Text = read("MUTABAKATGUID").ToString.Trim
