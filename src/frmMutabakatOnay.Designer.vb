@@ -25,10 +25,10 @@ Partial Class frmMutabakatOnay
         Me.txtId = New DevExpress.XtraEditors.TextEdit()
         Me.BarManager1 = New DevExpress.XtraBars.BarManager(Me.components)
         Me.Bar2 = New DevExpress.XtraBars.Bar()
-        Me.BarButtonItem1 = New DevExpress.XtraBars.BarButtonItem()
+        Me.btn_save = New DevExpress.XtraBars.BarButtonItem()
         Me.btn_saveClose = New DevExpress.XtraBars.BarButtonItem()
-        Me.BarButtonItem3 = New DevExpress.XtraBars.BarButtonItem()
-        Me.BarButtonItem4 = New DevExpress.XtraBars.BarButtonItem()
+        Me.btn_delete = New DevExpress.XtraBars.BarButtonItem()
+        Me.btn_close = New DevExpress.XtraBars.BarButtonItem()
         Me.StandaloneBarDockControl1 = New DevExpress.XtraBars.StandaloneBarDockControl()
         Me.barDockControlTop = New DevExpress.XtraBars.BarDockControl()
         Me.barDockControlBottom = New DevExpress.XtraBars.BarDockControl()
@@ -94,7 +94,7 @@ Partial Class frmMutabakatOnay
         Me.BarManager1.DockControls.Add(Me.StandaloneBarDockControl1)
         Me.BarManager1.DockManager = Me.DockManager1
         Me.BarManager1.Form = Me
-        Me.BarManager1.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.BarButtonItem1, Me.btn_saveClose, Me.BarButtonItem3, Me.BarButtonItem4})
+        Me.BarManager1.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.btn_save, Me.btn_saveClose, Me.btn_delete, Me.btn_close})
         Me.BarManager1.MainMenu = Me.Bar2
         Me.BarManager1.MaxItemId = 6
         '
@@ -105,7 +105,7 @@ Partial Class frmMutabakatOnay
         Me.Bar2.DockRow = 0
         Me.Bar2.DockStyle = DevExpress.XtraBars.BarDockStyle.Standalone
         Me.Bar2.FloatLocation = New System.Drawing.Point(686, 170)
-        Me.Bar2.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.BarButtonItem1, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btn_saveClose, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.BarButtonItem3, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.BarButtonItem4, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph)})
+        Me.Bar2.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btn_save, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btn_saveClose, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btn_delete, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph), New DevExpress.XtraBars.LinkPersistInfo(DevExpress.XtraBars.BarLinkUserDefines.PaintStyle, Me.btn_close, "", True, True, True, 0, Nothing, DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph)})
         Me.Bar2.OptionsBar.AllowQuickCustomization = False
         Me.Bar2.OptionsBar.DrawBorder = False
         Me.Bar2.OptionsBar.DrawDragBorder = False
@@ -115,13 +115,13 @@ Partial Class frmMutabakatOnay
         Me.Bar2.StandaloneBarDockControl = Me.StandaloneBarDockControl1
         Me.Bar2.Text = "Main menu"
         '
-        'BarButtonItem1
+        'btn_save
         '
-        Me.BarButtonItem1.Caption = "Kaydet"
-        Me.BarButtonItem1.Id = 2
-        Me.BarButtonItem1.ImageOptions.Image = CType(resources.GetObject("BarButtonItem1.ImageOptions.Image"), System.Drawing.Image)
-        Me.BarButtonItem1.ImageOptions.LargeImage = CType(resources.GetObject("BarButtonItem1.ImageOptions.LargeImage"), System.Drawing.Image)
-        Me.BarButtonItem1.Name = "BarButtonItem1"
+        Me.btn_save.Caption = "Kaydet"
+        Me.btn_save.Id = 2
+        Me.btn_save.ImageOptions.Image = CType(resources.GetObject("btn_save.ImageOptions.Image"), System.Drawing.Image)
+        Me.btn_save.ImageOptions.LargeImage = CType(resources.GetObject("btn_save.ImageOptions.LargeImage"), System.Drawing.Image)
+        Me.btn_save.Name = "btn_save"
         '
         'btn_saveClose
         '
@@ -131,23 +131,23 @@ Partial Class frmMutabakatOnay
         Me.btn_saveClose.ImageOptions.LargeImage = CType(resources.GetObject("btn_saveClose.ImageOptions.LargeImage"), System.Drawing.Image)
         Me.btn_saveClose.Name = "btn_saveClose"
         '
-        'BarButtonItem3
+        'btn_delete
         '
-        Me.BarButtonItem3.Caption = "Sil"
-        Me.BarButtonItem3.Id = 4
-        Me.BarButtonItem3.ImageOptions.Image = CType(resources.GetObject("BarButtonItem3.ImageOptions.Image"), System.Drawing.Image)
-        Me.BarButtonItem3.ImageOptions.LargeImage = CType(resources.GetObject("BarButtonItem3.ImageOptions.LargeImage"), System.Drawing.Image)
-        Me.BarButtonItem3.Name = "BarButtonItem3"
-        Me.BarButtonItem3.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
+        Me.btn_delete.Caption = "Sil"
+        Me.btn_delete.Id = 4
+        Me.btn_delete.ImageOptions.Image = CType(resources.GetObject("btn_delete.ImageOptions.Image"), System.Drawing.Image)
+        Me.btn_delete.ImageOptions.LargeImage = CType(resources.GetObject("btn_delete.ImageOptions.LargeImage"), System.Drawing.Image)
+        Me.btn_delete.Name = "btn_delete"
+        Me.btn_delete.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
         '
-        'BarButtonItem4
+        'btn_close
         '
-        Me.BarButtonItem4.Caption = "Kapat"
-        Me.BarButtonItem4.Id = 5
-        Me.BarButtonItem4.ImageOptions.Image = CType(resources.GetObject("BarButtonItem4.ImageOptions.Image"), System.Drawing.Image)
-        Me.BarButtonItem4.ImageOptions.LargeImage = CType(resources.GetObject("BarButtonItem4.ImageOptions.LargeImage"), System.Drawing.Image)
-        Me.BarButtonItem4.ItemShortcut = New DevExpress.XtraBars.BarShortcut(System.Windows.Forms.Keys.Escape)
-        Me.BarButtonItem4.Name = "BarButtonItem4"
+        Me.btn_close.Caption = "Kapat"
+        Me.btn_close.Id = 5
+        Me.btn_close.ImageOptions.Image = CType(resources.GetObject("btn_close.ImageOptions.Image"), System.Drawing.Image)
+        Me.btn_close.ImageOptions.LargeImage = CType(resources.GetObject("btn_close.ImageOptions.LargeImage"), System.Drawing.Image)
+        Me.btn_close.ItemShortcut = New DevExpress.XtraBars.BarShortcut(System.Windows.Forms.Keys.Escape)
+        Me.btn_close.Name = "btn_close"
         '
         'StandaloneBarDockControl1
         '
@@ -307,10 +307,10 @@ Partial Class frmMutabakatOnay
     Friend WithEvents txtcevaplayan As DevExpress.XtraEditors.TextEdit
     Friend WithEvents BarManager1 As DevExpress.XtraBars.BarManager
     Friend WithEvents Bar2 As DevExpress.XtraBars.Bar
-    Friend WithEvents BarButtonItem1 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btn_save As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents btn_saveClose As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents BarButtonItem3 As DevExpress.XtraBars.BarButtonItem
-    Friend WithEvents BarButtonItem4 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btn_delete As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btn_close As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents StandaloneBarDockControl1 As DevExpress.XtraBars.StandaloneBarDockControl
     Friend WithEvents barDockControlTop As DevExpress.XtraBars.BarDockControl
     Friend WithEvents barDockControlBottom As DevExpress.XtraBars.BarDockControl

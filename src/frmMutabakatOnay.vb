@@ -54,7 +54,7 @@ WHERE COALESCE(NULLIF(MUTGRUPGUID,''),MUTGUID)=@RefNo)SS LEFT JOIN " & Mutabakat
         End Try
     End Sub
 
-    Private Sub BarButtonItem1_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem1.ItemClick, btn_saveClose.ItemClick
+    Private Sub btn_save_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles btn_save.ItemClick, btn_saveClose.ItemClick
         Try
             ' An empty date is filled with the current time and the save stops, so the user must
             ' press save again.
@@ -111,7 +111,7 @@ VALUES(@RefNo,@Durum,@CarKod,@Tarih,@Ip,@KulKod,
     End Sub
 
 
-    Private Sub BarButtonItem3_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem3.ItemClick
+    Private Sub btn_delete_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles btn_delete.ItemClick
         Try
             If (MutId <> 0) Then
             Else
@@ -140,7 +140,7 @@ VALUES(@RefNo,@Durum,@CarKod,@Tarih,@Ip,@KulKod,
         End Try
     End Sub
 
-    Private Sub BarButtonItem4_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItem4.ItemClick
+    Private Sub btn_close_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles btn_close.ItemClick
         Me.Close()
     End Sub
 End Class

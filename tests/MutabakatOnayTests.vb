@@ -105,7 +105,7 @@ Public Class MutabakatOnayTests
         Dim once = kimlikler()
         Using frm As New frmMutabakatOnay
             frm.Eski("G-1")
-            Assert.Equal({frm.Msg.AskDelete, frm.Msg.Deleted}, Cevapla(DialogResult.OK, Sub() frm.BarButtonItem3.PerformClick()))
+            Assert.Equal({frm.Msg.AskDelete, frm.Msg.Deleted}, Cevapla(DialogResult.OK, Sub() frm.btn_delete.PerformClick()))
         End Using
         Assert.Equal(once.Take(once.Count - 1), kimlikler())
     End Sub
